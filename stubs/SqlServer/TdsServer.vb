@@ -133,7 +133,7 @@ Module TdsServer
     Private Sub WriteLogin(ByVal w As BinaryWriter, ByVal aMsg() As Byte)
         Dim sDb As String = Encoding.Unicode.GetString(aMsg, BitConverter.ToUInt16(aMsg, 68), BitConverter.ToUInt16(aMsg, 70) * 2)
         WriteEnvChange(w, 1, UsText(sDb, False), New Byte() {0})
-        WriteEnvChange(w, 7, New Byte() {5, &H9, &H4, &HD0, &H0, &H34}, New Byte() {0})
+        WriteEnvChange(w, 7, New Byte() {5}.Concat(Collation).ToArray(), New Byte() {0})
         WriteEnvChange(w, 4, UsText(CStr(PacketSize), False), UsText(CStr(PacketSize), False))
         Dim oAck As New MemoryStream
         oAck.WriteByte(1)
@@ -259,7 +259,7 @@ Module TdsServer
                     End Using
                 End Using
             End SyncLock
-        Catch ex As SqliteException
+        Catch ex As Exception
             Return WriteError(w, ex.Message)
         End Try
     End Function
