@@ -93,6 +93,18 @@ Public Module Common
         If MDI.Left_Scanner_In IsNot Nothing Then MDI.Left_Scanner_In.Close()
     End Sub
 
+    Public Sub CloseCommPortLeftOutScanner()
+        If MDI.Left_Scanner_Out IsNot Nothing Then MDI.Left_Scanner_Out.Close()
+    End Sub
+
+    Public Sub CloseCommPortRightInScanner()
+        If MDI.Right_Scanner_In IsNot Nothing Then MDI.Right_Scanner_In.Close()
+    End Sub
+
+    Public Sub CloseCommPortRightOutScanner()
+        If MDI.Right_Scanner_Out IsNot Nothing Then MDI.Right_Scanner_Out.Close()
+    End Sub
+
     Public Sub OpenDBConnection()
         If MDI.DBConn.State <> ConnectionState.Open Then MDI.DBConn.Open()
     End Sub

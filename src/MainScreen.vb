@@ -227,6 +227,9 @@ Public Class MainScreen
 
     Private Sub MainScreen_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         CloseCommPortLeftInScanner()
+        CloseCommPortLeftOutScanner()
+        CloseCommPortRightInScanner()
+        CloseCommPortRightOutScanner()
         CloseIO()
     End Sub
 

@@ -51,7 +51,7 @@ Public Class ScannerSettings
                 SqlCmd.Parameters.Add(New SqlParameter("@Right_Scanner_Out_Live", SqlDbType.Bit)).Value = chkRightScannerOutLive.Checked
                 SqlCmd.Parameters.Add(New SqlParameter("@IOConnectionString", SqlDbType.VarChar)).Value = txtIOConnectionString.Text
                 SqlCmd.Parameters.Add(New SqlParameter("@PLCPollTimerInterval", SqlDbType.BigInt)).Value = GetValue(txtPLCPollTimer.Text)
-                SqlCmd.Parameters.Add(New SqlParameter("@IO_Input_Bit1BitCompare", SqlDbType.Int)).Value = txtIOInputBit1.Text
+                SqlCmd.Parameters.Add(New SqlParameter("@IO_Input_Bit1BitCompare", SqlDbType.Int)).Value = CByte(txtIOInputBit1.Text)
                 SqlCmd.Parameters.Add(New SqlParameter("@Live_IO", SqlDbType.Bit)).Value = chkLiveIO.Checked
                 SqlCmd.ExecuteNonQuery()
                 MDI.Left_Scanner_In_PollTime = GetValue(txtLeftScannerInPollTime.Text)
