@@ -47,36 +47,34 @@ Public Module Common
 
     Public Sub OpenCommPortLeftInScanner()
         If MDI.Left_Scanner_In_Live Then
-            MDI.Left_Scanner_In = OpenCommPort(MDI.Left_Scanner_In, MDI.Left_Scanner_In_PortName, MDI.Left_Scanner_In_BaudRate, MDI.Left_Scanner_In_Parity, MDI.Left_Scanner_In_DataBits, MDI.Left_Scanner_In_StopBits)
+            MDI.Left_Scanner_In = OpenCommPort(MDI.Left_Scanner_In_PortName, MDI.Left_Scanner_In_BaudRate, MDI.Left_Scanner_In_Parity, MDI.Left_Scanner_In_DataBits, MDI.Left_Scanner_In_StopBits)
         End If
     End Sub
 
     Public Sub OpenCommPortLeftOutScanner()
         If MDI.Left_Scanner_Out_Live Then
-            MDI.Left_Scanner_Out = OpenCommPort(MDI.Left_Scanner_Out, MDI.Left_Scanner_Out_PortName, MDI.Left_Scanner_Out_BaudRate, MDI.Left_Scanner_Out_Parity, MDI.Left_Scanner_Out_DataBits, MDI.Left_Scanner_Out_StopBits)
+            MDI.Left_Scanner_Out = OpenCommPort(MDI.Left_Scanner_Out_PortName, MDI.Left_Scanner_Out_BaudRate, MDI.Left_Scanner_Out_Parity, MDI.Left_Scanner_Out_DataBits, MDI.Left_Scanner_Out_StopBits)
         End If
     End Sub
 
     Public Sub OpenCommPortRightInScanner()
         If MDI.Right_Scanner_In_Live Then
-            MDI.Right_Scanner_In = OpenCommPort(MDI.Right_Scanner_In, MDI.Right_Scanner_In_PortName, MDI.Right_Scanner_In_BaudRate, MDI.Right_Scanner_In_Parity, MDI.Right_Scanner_In_DataBits, MDI.Right_Scanner_In_StopBits)
+            MDI.Right_Scanner_In = OpenCommPort(MDI.Right_Scanner_In_PortName, MDI.Right_Scanner_In_BaudRate, MDI.Right_Scanner_In_Parity, MDI.Right_Scanner_In_DataBits, MDI.Right_Scanner_In_StopBits)
         End If
     End Sub
 
     Public Sub OpenCommPortRightOutScanner()
         If MDI.Right_Scanner_Out_Live Then
-            MDI.Right_Scanner_Out = OpenCommPort(MDI.Right_Scanner_Out, MDI.Right_Scanner_Out_PortName, MDI.Right_Scanner_Out_BaudRate, MDI.Right_Scanner_Out_Parity, MDI.Right_Scanner_Out_DataBits, MDI.Right_Scanner_Out_StopBits)
+            MDI.Right_Scanner_Out = OpenCommPort(MDI.Right_Scanner_Out_PortName, MDI.Right_Scanner_Out_BaudRate, MDI.Right_Scanner_Out_Parity, MDI.Right_Scanner_Out_DataBits, MDI.Right_Scanner_Out_StopBits)
         End If
     End Sub
 
     ''' <summary>
-    ''' Closes the port a side had before, then opens it anew with the settings; an error is logged
-    ''' and leaves the new port closed.
+    ''' Opens a side's port with the settings; an error is logged and leaves the port closed.
     ''' </summary>
-    Private Function OpenCommPort(ByVal oOld As ScannerPort, ByVal sPortName As String, ByVal sBaudRate As String, ByVal sParity As String, ByVal sDataBits As String, ByVal sStopBits As String) As ScannerPort
+    Private Function OpenCommPort(ByVal sPortName As String, ByVal sBaudRate As String, ByVal sParity As String, ByVal sDataBits As String, ByVal sStopBits As String) As ScannerPort
         Dim oPort As New ScannerPort
         Try
-            If oOld IsNot Nothing Then oOld.Close()
             oPort.PortName = sPortName
             oPort.BaudRate = sBaudRate
             oPort.Parity = [Enum].Parse(GetType(Parity), sParity, True)
